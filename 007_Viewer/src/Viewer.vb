@@ -12,6 +12,10 @@ Partial Public Class Viewer
 
     End Sub
 
+    <STAThread()> Public Shared Sub Main()
+        Application.Run(New Viewer())
+    End Sub
+
     Private Sub lstDrive_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDrive.SelectedIndexChanged
         On Error Resume Next
         lstDir.Path = lstDrive.Drive
