@@ -104,7 +104,7 @@ Public Class Form1
     ''' </summary>
     Private Sub MetaDraw1_OnHotSpot(ByVal sender As System.Object, ByVal e As BTIS.MetaDraw.HotSpotEventArgs) Handles MetaDraw1.OnHotSpot
         'Turn HotSpot On or Off
-        bHotSpot = (e.State <> HotSpot.On)
+        bHotSpot = (e.State = HotSpot.On)
         'Need to save the current button
         'so I can reference it in MetaDraw1_MouseDown and MetaDraw1_MouseUp
         If bHotSpot Then iCurrent = MetaDraw1.Current

@@ -94,7 +94,7 @@ Public Class Form1
 		MDraw.PicBackColor = System.Drawing.Color.FromArgb(0, CInt(greenCol), CInt(blueCol), CInt(redCol))
 
 	End Sub
-	Private Sub MDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MDraw.Click
 
 		If Timer1.Enabled Then
 			Timer1.Enabled = False

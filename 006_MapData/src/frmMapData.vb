@@ -27,9 +27,9 @@ Partial Public Class frmMapData
 
     Private Sub chkShow_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShow.CheckedChanged
         If Not bIsInitializing Then
-            MetaDraw1.ObjMove(ObjMove.NextObject)
-            ' Restyles each object from the next one on, stopping at the first index of 10 or
-            ' below; only indexes above 10 are states.
+            MetaDraw1.ObjMove(ObjMove.moFirst)
+            ' Restyles each top-level object from the first one on, stopping at the first index of
+            ' 10 or below; only indexes above 10 are states.
             While MetaDraw1.Current > 10
                 UpdateState()
                 MetaDraw1.ObjMove(ObjMove.NextFrame)
