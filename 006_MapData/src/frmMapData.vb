@@ -96,8 +96,9 @@ Partial Public Class frmMapData
     Private Sub UpdateState()
         Dim fPop As Single
 
-        ' For example, 2500 gives FwdDiagonal; zero, negative or unchecked gives Transparent.
-        fPop = IIf(chkShow.Checked, MetaDraw1.ObjTags("Population"), 0)
+        ' For example, 2500 gives FwdDiagonal; zero, negative, not a number or unchecked gives
+        ' Transparent.
+        fPop = IIf(chkShow.Checked, Val(MetaDraw1.ObjTags("Population")), 0)
         If (fPop > 0) Then
             Select Case fPop
                 Case Is >= 10000
