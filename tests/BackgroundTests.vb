@@ -12,7 +12,6 @@ Public Class BackgroundTests
     Private ReadOnly image As String = Path.Combine(Path.GetTempPath(), "background-test.png")
 
     Public Sub New()
-        f.Timer1.Enabled = False
         Using b As New Bitmap(8, 6) : b.Save(image, ImageFormat.Png) : End Using
     End Sub
 
@@ -31,6 +30,11 @@ Public Class BackgroundTests
     Private Function Colours() As Single()
         Return {CSng(Field(f, "curPal").GetValue(f)), CSng(Field(f, "redCol").GetValue(f)), CSng(Field(f, "greenCol").GetValue(f)), CSng(Field(f, "blueCol").GetValue(f))}
     End Function
+
+    <Fact> Public Sub StartDrawsALeftRightGradientWithTheColoursCycling()
+        Assert.Equal(GradientStyle.gsHorizontal, md.GradientStyle)
+        Assert.True(f.Timer1.Enabled)
+    End Sub
 
     <Fact> Public Sub ATimerTickStepsTheColoursIntoBorderAndBackground()
         SetColours(4, 235, 5, 250)

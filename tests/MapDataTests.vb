@@ -34,6 +34,13 @@ Public Class MapDataTests
         Return EveryObject(md, Function() md.FillStyle)
     End Function
 
+    <Fact> Public Sub StartShowsTheStatesHatchedByPopulationDensity()
+        Assert.Equal(6, md.ObjCount(ObjHandle.objGroup1))
+        Assert.All(EveryObject(md, Function() md.ObjTags("StateName")), Sub(name) Assert.NotNull(name))
+        Assert.All(EveryObject(md, Function() md.ObjTags("Population")), Sub(population) Assert.True(IsNumeric(population)))
+        Assert.Equal(bands, Styles().ToArray())
+    End Sub
+
     <Fact> Public Sub HoverShowsTheStateUnderThePointerThenTheSelectedOne()
         Mouse(md, "Move", Centre(12))
         Assert.Equal("Eastmark", f.lblState.Text)
