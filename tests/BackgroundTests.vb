@@ -5,9 +5,8 @@ Imports Background
 Imports Xunit
 
 Public Class BackgroundTests
-    Implements IDisposable
+    Inherits FormTest(Of Form1)
 
-    Private ReadOnly f As Form1 = Open(New Form1())
     Private ReadOnly md As MetaDraw = f.MDraw
     Private ReadOnly image As String = Path.Combine(Path.GetTempPath(), "background-test.png")
 
@@ -15,8 +14,8 @@ Public Class BackgroundTests
         Using b As New Bitmap(8, 6) : b.Save(image, ImageFormat.Png) : End Using
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         File.Delete(image)
     End Sub
 

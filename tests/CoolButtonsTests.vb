@@ -3,15 +3,10 @@ Imports CoolButtons
 Imports Xunit
 
 Public Class CoolButtonsTests
-    Implements IDisposable
+    Inherits FormTest(Of Form1)
 
     ' The picture's buttons are 11 to 13; Form1_Load adds the status text as 14.
-    Private ReadOnly f As Form1 = Open(New Form1())
     Private ReadOnly md As MetaDraw = f.MetaDraw1
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
-    End Sub
 
     Private Function Status() As String
         md.Current = 14

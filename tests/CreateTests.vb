@@ -4,14 +4,9 @@ Imports Create
 Imports Xunit
 
 Public Class CreateTests
-    Implements IDisposable
+    Inherits FormTest(Of Form1)
 
-    Private ReadOnly f As Form1 = Open(New Form1())
     Private ReadOnly md As MetaDraw = f.MetaDraw1
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
-    End Sub
 
     ''' <summary>Chooses the type in the box and adds an object; returns the new object.</summary>
     Private Function Add(ByVal type As Integer) As Object

@@ -3,16 +3,11 @@ Imports Eyes
 Imports Xunit
 
 Public Class EyesTests
-    Implements IDisposable
+    Inherits FormTest(Of Form1)
 
     ' The picture: 11 the face, 12 the eyes' group with 13 to 16 (left white, left pupil, right
     ' white, right pupil), then 17 and 18 with the eyes' GroupID.
-    Private ReadOnly f As Form1 = Open(New Form1())
     Private ReadOnly md As MetaDraw = f.MetaDraw1
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
-    End Sub
 
     Private Function CentreX(ByVal handle As Integer) As Integer
         md.Current = handle

@@ -5,6 +5,17 @@ Imports Xunit
 ' The forms share one Windows Forms message loop under Mono: the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
+''' <summary>Opens a form as the program does, for each test, and closes it after.</summary>
+Public MustInherit Class FormTest(Of T As {Form, New})
+    Implements IDisposable
+
+    Protected ReadOnly f As T = Open(New T())
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        f.Dispose()
+    End Sub
+End Class
+
 ''' <summary>Drives the forms as a user would: shows them, raises their controls' events, answers their dialogs.</summary>
 Module Helpers
     Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly

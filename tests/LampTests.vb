@@ -3,14 +3,9 @@ Imports Lamp
 Imports Xunit
 
 Public Class LampTests
-    Implements IDisposable
+    Inherits FormTest(Of Form1)
 
-    Private ReadOnly f As Form1 = Open(New Form1())
     Private ReadOnly md As MetaDraw = f.MetaDraw1
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
-    End Sub
 
     <Fact> Public Sub StartShowsThePictureWithTheLightOff()
         Assert.True(md.ObjCount(ObjHandle.objGroup1) >= 4)

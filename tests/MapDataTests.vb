@@ -3,16 +3,15 @@ Imports MapData
 Imports Xunit
 
 Public Class MapDataTests
-    Implements IDisposable
+    Inherits FormTest(Of frmMapData)
 
     ' The map's states are 11 to 16, with populations 25000, 5000, 500, 50, 5 and 0.
-    Private ReadOnly f As frmMapData = Open(New frmMapData())
     Private ReadOnly md As MetaDraw = f.MetaDraw1
     Private ReadOnly bands As FillStyle() = {FillStyle.Solid, FillStyle.FwdDiagonal, FillStyle.BwdDiagonal, FillStyle.Cross, FillStyle.DiagonalCross, FillStyle.Transparent}
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         f.Timer1.Enabled = False
-        f.Dispose()
+        MyBase.Dispose()
     End Sub
 
     Private Function Centre(ByVal state As Integer) As Point

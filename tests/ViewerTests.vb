@@ -4,9 +4,8 @@ Imports BTIS.MetaDraw
 Imports Xunit
 
 Public Class ViewerTests
-    Implements IDisposable
+    Inherits FormTest(Of Viewer.Viewer)
 
-    Private ReadOnly f As Viewer.Viewer = Open(New Viewer.Viewer())
     Private ReadOnly md As MetaDraw = f.MetaDraw
     Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "viewer-test-" & Guid.NewGuid().ToString("N"))
 
@@ -23,8 +22,8 @@ Public Class ViewerTests
         Raise(f.lstDir, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        f.Dispose()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         Directory.Delete(folder, True)
     End Sub
 
