@@ -54,10 +54,9 @@ Public Class Form1
 
     Private Sub btnShadowColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShadowColor.Click
         ColorDialog1.Color = lblShadowColor.BackColor
-        ' The dialog result is ignored. On Cancel the colour set just above is reapplied, so
-        ' nothing changes.
-        ColorDialog1.ShowDialog()
-        SetShadowColor(ColorDialog1.Color)
+        ' Only OK applies the colour: a colour picked in the dialog and then cancelled stays
+        ' unused.
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then SetShadowColor(ColorDialog1.Color)
     End Sub
 
     ''' <summary>
