@@ -134,8 +134,8 @@ Public Class MetaDraw
     Public Function ChangeLogicalCoords(ByVal left As Integer, ByVal top As Integer, ByVal width As Integer, ByVal height As Integer, Optional ByVal flags As ChangeCoordsFlags = 0) As Integer
         Dim r = PxRect(New Rectangle(left, top, width, height))
         If (flags And ChangeCoordsFlags.ccToMMetafile) <> 0 Then r.Size = New SizeF(width / TwipsPerPixel, height / TwipsPerPixel)
-        Dim origin = If((flags And ChangeCoordsFlags.ccCtrlFlag) <> 0, PointF.Empty, PicRect().Location)
-        r.Offset(origin.X - PicRect().X - AutoScrollPosition.X, origin.Y - PicRect().Y - AutoScrollPosition.Y)
+        Dim shift = If((flags And ChangeCoordsFlags.ccCtrlFlag) <> 0, PicRect().Location, PointF.Empty)
+        r.Offset(-shift.X - AutoScrollPosition.X, -shift.Y - AutoScrollPosition.Y)
         If (flags And ChangeCoordsFlags.ccScrollBars) <> 0 Then AutoScrollMinSize = New Size(CInt(r.Right), CInt(r.Bottom))
         Return CInt(r.Width)
     End Function
