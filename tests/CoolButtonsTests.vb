@@ -28,12 +28,18 @@ Public Class CoolButtonsTests
     End Sub
 
     <Fact> Public Sub PressingMovesTheButtonByTheOffsetAndDropsItsShadowUntilRelease()
+        md.Current = 13
+        Dim other = md.ObjGetBounds(CoordType.Logical)
         Dim before = PressOn(12)
         md.Current = 12
         Assert.Equal(before.Location + New Size(10, 10), md.ObjGetBounds(CoordType.Logical).Location)
         Assert.Equal(0, md.ObjShadowOfsX)
         Assert.Equal(0, md.ObjShadowOfsY)
+        ' Dragged onto another button before the release: the pressed one still comes back.
+        Mouse(md, "Move", PixelOf(md, other.Left + 20, other.Top + 20))
         Mouse(md, "Up", Point.Empty)
+        md.Current = 13
+        Assert.Equal(other, md.ObjGetBounds(CoordType.Logical))
         md.Current = 12
         Assert.Equal(before, md.ObjGetBounds(CoordType.Logical))
         Assert.Equal(10, md.ObjShadowOfsX)

@@ -60,6 +60,8 @@ Public Class MapDataTests
         Raise(f, "Timer1_Tick", f.Timer1, EventArgs.Empty)
         md.Current = 13
         Assert.False(md.ObjVisible)
+        ClickAt(Centre(13))
+        Assert.True(f.Timer1.Enabled)
         ClickAt(Nowhere())
         Assert.False(f.Timer1.Enabled)
         md.Current = 13

@@ -59,7 +59,10 @@ Public Class ViewerTests
     <Fact> Public Sub FitToWindowFitsAndUncheckedDrawsAtTheZoom()
         f.lstFile.SelectedItem = "b.mdp"
         Assert.Equal(AutoScaleMode.metaFitToWindow, md.AutoScale)
+        ' b.mdp is 3000 twips, 200 pixels, wide; the box shows two decimals.
+        Assert.InRange(CDbl(f.nupdZoom.Text), md.ClientSize.Width / 200 - 0.01, md.ClientSize.Width / 200 + 0.01)
         f.chkFitToWindow.Checked = False
+        Assert.InRange(md.PicXSize / 15, md.ClientSize.Width - 1, md.ClientSize.Width + 1)
         f.nupdZoom.Value = 2
         Assert.Equal(AutoScaleMode.metaNoScale, md.AutoScale)
         Assert.Equal(2 * md.OrigWidth, md.PicXSize)

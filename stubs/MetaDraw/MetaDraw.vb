@@ -29,6 +29,7 @@ Public Class MetaDraw
     Private mOptions As PictureFlags
     Private mMousePointer As MousePointer
     Private hot, drag As MDObject
+    Private held As Boolean
     Private dragFrom As Point
 
     Public Sub New()
@@ -81,9 +82,10 @@ Public Class MetaDraw
         End Set
     End Property
 
+    ''' <summary>In twips, like OrigWidth.</summary>
     Public ReadOnly Property ClientWidth As Integer
         Get
-            Return ClientSize.Width
+            Return CInt(ClientSize.Width * TwipsPerPixel)
         End Get
     End Property
 
@@ -587,9 +589,9 @@ Public Class MetaDraw
         Return PxRect(o.Bounds).Contains(pt)
     End Function
 
-    ''' <summary>How many visible objects are under the point (client pixels); Current becomes the topmost.</summary>
+    ''' <summary>How many objects, hidden ones too, are under the point (client pixels); Current becomes the topmost.</summary>
     Public Function ObjectsHitTest(ByVal pt As Point) As Integer
-        Dim hits = objs.FindAll(Function(o) Not IsGroup(o) AndAlso Hit(o, pt))
+        Dim hits = objs.FindAll(Function(o) Not IsGroup(o) AndAlso PxRect(o.Bounds).Contains(pt))
         If hits.Count > 0 Then Current = HandleOf(hits(hits.Count - 1))
         Return hits.Count
     End Function
@@ -623,16 +625,18 @@ Public Class MetaDraw
             MoveTrees(New List(Of MDObject) From {drag}, pt.X - dragFrom.X, pt.Y - dragFrom.Y)
             dragFrom = pt
         End If
-        If HotSpots Then SetHot(HotSpotAt(e.Location))
+        ' While a button is held, the pressed object stays Current and no hotspot changes.
+        If HotSpots AndAlso Not held Then SetHot(HotSpotAt(e.Location))
         MyBase.OnMouseMove(e)
     End Sub
 
     Protected Overrides Sub OnMouseLeave(ByVal e As EventArgs)
-        If HotSpots Then SetHot(Nothing)
+        If HotSpots AndAlso Not held Then SetHot(Nothing)
         MyBase.OnMouseLeave(e)
     End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        held = True
         If e.Button = MouseButtons.Left Then
             Dim h = HotSpotAt(e.Location)
             If h IsNot Nothing Then
@@ -654,6 +658,7 @@ Public Class MetaDraw
 
     Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
         drag = Nothing
+        held = False
         MyBase.OnMouseUp(e)
     End Sub
 
