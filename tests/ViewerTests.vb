@@ -33,6 +33,8 @@ Public Class ViewerTests
         Assert.True(f.chkFitToWindow.Checked)
         Assert.False(f.nupdZoom.Enabled)
         Assert.True(f.btnColor.Visible)
+        Assert.Equal(f.ClientSize.Width - 5, f.lstDrive.Right)
+        Assert.Equal(f.lstDrive.Left - 5, md.Right)
     End Sub
 
     <Fact> Public Sub ChoosingAFolderListsItsPictureFilesOnly()

@@ -31,6 +31,7 @@ Partial Public Class Viewer
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lstFile.Pattern = "*.emf;*.wmf;*.bmp;*.dib;*.ico;*.jpg;*.jpeg;*.gif;*.tiff;*.exif;*.png;*.mdp"
+        Form1_Resize(Me, EventArgs.Empty)
     End Sub
 
     Private Sub lstFile_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFile.SelectedIndexChanged
