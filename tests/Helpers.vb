@@ -100,10 +100,10 @@ Module Helpers
         Find(Of Button)(dialog).Find(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
-    ''' <summary>Picks a colour in the colour dialog, then OK.</summary>
-    Sub PickColor(ByVal dialog As ColorDialog, ByVal c As Color, ByVal window As Form)
+    ''' <summary>Picks a colour in the colour dialog, then OK (or the button given).</summary>
+    Sub PickColor(ByVal dialog As ColorDialog, ByVal c As Color, ByVal window As Form, Optional ByVal button As String = "OK")
         dialog.Color = c
-        Press(window, "OK")
+        Press(window, button)
     End Sub
 
     ''' <summary>Types a path into the file dialog, then Open.</summary>

@@ -58,11 +58,7 @@ Public Class LampTests
         Answer(AddressOf f.btnShadowColor.PerformClick, Sub(w) PickColor(f.ColorDialog1, Color.Red, w))
         Assert.Equal(Color.Red.ToArgb(), f.lblShadowColor.BackColor.ToArgb())
         Assert.All(EveryObject(md, Function() md.ObjShadowColor), Sub(c) Assert.Equal(Color.Red.ToArgb(), c.ToArgb()))
-        Answer(AddressOf f.btnShadowColor.PerformClick,
-               Sub(w)
-                   f.ColorDialog1.Color = Color.Blue
-                   Press(w, "Cancel")
-               End Sub)
+        Answer(AddressOf f.btnShadowColor.PerformClick, Sub(w) PickColor(f.ColorDialog1, Color.Blue, w, "Cancel"))
         Assert.Equal(Color.Red.ToArgb(), f.lblShadowColor.BackColor.ToArgb())
         Assert.All(EveryObject(md, Function() md.ObjShadowColor), Sub(c) Assert.Equal(Color.Red.ToArgb(), c.ToArgb()))
     End Sub

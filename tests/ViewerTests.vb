@@ -78,11 +78,14 @@ Public Class ViewerTests
         Next
     End Sub
 
-    <Fact> Public Sub ColorColoursTheButtonAndThePicturesRectanglesAndEllipses()
+    <Fact> Public Sub ColorColoursTheButtonAndThePicturesRectanglesAndEllipsesButCancelChangesNothing()
         f.lstFile.SelectedItem = "b.mdp"
         Answer(AddressOf f.btnColor.PerformClick, Sub(w) PickColor(f.ColorDialog1, Color.Red, w))
         Assert.Equal(Color.Red.ToArgb(), f.btnColor.BackColor.ToArgb())
         Assert.Equal(Color.Cyan.ToArgb(), f.btnColor.ForeColor.ToArgb())
+        Assert.All(EveryObject(md, Function() md.FillColor), Sub(c) Assert.Equal(Color.Red.ToArgb(), c.ToArgb()))
+        Answer(AddressOf f.btnColor.PerformClick, Sub(w) PickColor(f.ColorDialog1, Color.Blue, w, "Cancel"))
+        Assert.Equal(Color.Red.ToArgb(), f.btnColor.BackColor.ToArgb())
         Assert.All(EveryObject(md, Function() md.FillColor), Sub(c) Assert.Equal(Color.Red.ToArgb(), c.ToArgb()))
     End Sub
 

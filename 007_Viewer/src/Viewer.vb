@@ -101,7 +101,7 @@ Partial Public Class Viewer
     End Sub
 
     Private Sub btnColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnColor.Click
-        ColorDialog1.ShowDialog()
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         btnColor.BackColor = ColorDialog1.Color
         ' Inverts the chosen colour's RGB bits and forces alpha to opaque so the "..." text stays
         ' readable. For example, red FFFF0000 gives FF00FFFF (cyan).
