@@ -61,6 +61,7 @@ Partial Public Class frmMapData
             OForm.txtState.Text = lblState.Text
             OForm.txtPopulation.Text = lblPopulation.Text
             OForm.ShowDialog(Me)
+            OForm.Dispose()
         End If
     End Sub
 
@@ -157,7 +158,7 @@ Partial Public Class frmMapData
         If Not bIsInitializing Then
             ' Hovering moves Current to other states, so only write back when the labels show the
             ' selected one.
-            If (lCurrState = MetaDraw1.Current) Then
+            If (lCurrState = MetaDraw1.Current And lCurrState > 10) Then
                 MetaDraw1.ObjTags("Population") = lblPopulation.Text
                 UpdateState()
             End If
