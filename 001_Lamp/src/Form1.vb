@@ -47,7 +47,7 @@ Public Class Form1
             .FillColor = lFillColor
             .LineColor = lFillColor
             .TextColor = lFillColor
-            .ObjShadow = CInt(rbtnLightOn.Checked) << 31 >> 31      '-1 if rbtnLightOn else 0
+            .ObjShadow = CInt(rbtnLightOn.Checked)      '-1 if rbtnLightOn else 0
             .ObjSelected = False
         End With
     End Sub
@@ -75,7 +75,7 @@ Public Class Form1
     Private Sub rbtnLightOff_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtnLightOff.CheckedChanged
         SwitchColors()
         DrawShadow()
-        MetaDraw1.MousePointer = CType(0, BTIS.MetaDraw.MousePointer) 'use system-defined mousepointer
+        MetaDraw1.MousePointer = MousePointer.Default 'use system-defined mousepointer
         cmbEditMode.SelectedItem = "View"
     End Sub
 
@@ -93,36 +93,36 @@ Public Class Form1
 
     Private Sub DrawShadow()
         Dim f As Single
-        Dim lLampDrawX As Int32, lLampDrawY As Int32
-        Dim lOldShadowStyle As BTIS.MetaDraw.ObjShadow
-        Dim lD As System.Drawing.Rectangle
-        Dim lWaveX As Int32, lWaveY As Int32
+        Dim lCenterX As Int32, lCenterY As Int32
+        Dim lShadowStyle As BTIS.MetaDraw.ObjShadow
+        Dim lBounds As System.Drawing.Rectangle
+        Dim lLampLogicX As Int32, lLampLogicY As Int32
 
         ' If neither button is checked, the style keeps its default of 0.
         If rbtnShadowStyleNone.Checked Then
-            lOldShadowStyle = 0&
+            lShadowStyle = ObjShadow.None
         ElseIf rbtnShadowStyleNormal.Checked Then
-            lOldShadowStyle = 2&
+            lShadowStyle = 2&
         End If
 
         With MetaDraw1
 
-            lWaveX = .ClientToLogicX(lLampX)
-            lWaveY = .ClientToLogicY(lLampY)
+            lLampLogicX = .ClientToLogicX(lLampX)
+            lLampLogicY = .ClientToLogicY(lLampY)
 
             ' get shape's center
-            .Current = CType(5, ObjHandle)
-            .ObjMove(CType(14, BTIS.MetaDraw.ObjMove))
+            .Current = 5
+            .ObjMove(ObjMove.moFirst)
 
-            Do Until .Current <= CType(10, ObjHandle)
-                lD = .ObjGetBounds(CType(0, CoordType))
+            Do Until .Current <= 10
+                lBounds = .ObjGetBounds(CoordType.Logical)
                 ' The "/" gives a Double and assigning it to Int32 rounds half to even. Left 10
                 ' and Right 15 give 12.5, stored as 12.
-                lLampDrawX = (lD.Left + lD.Right) / 2&
-                lLampDrawY = (lD.Top + lD.Bottom) / 2&
+                lCenterX = (lBounds.Left + lBounds.Right) / 2&
+                lCenterY = (lBounds.Top + lBounds.Bottom) / 2&
 
                 ' from object to mouse pos
-                f = Math.Sqrt((lWaveX - lLampDrawX) * (lWaveX - lLampDrawX) + (lWaveY - lLampDrawY) * (lWaveY - lLampDrawY))
+                f = Math.Sqrt((lLampLogicX - lCenterX) * (lLampLogicX - lCenterX) + (lLampLogicY - lCenterY) * (lLampLogicY - lCenterY))
                 ' The lamp is exactly on the centre here, so there is no direction to use and
                 ' dividing by f would fail.
                 If f = 0 Then
@@ -132,15 +132,15 @@ Public Class Form1
                     ' The offset is the unit vector pointing from the lamp to the shape, scaled by
                     ' the slider (1 to 500). With the lamp at (0,0), the centre at (300,400) and
                     ' the slider at 250: f = 500, giving an offset of (150,200).
-                    .ObjShadowOfsX = (lLampDrawX - lWaveX) / f * CInt(hscShadowOffset.Value)
-                    .ObjShadowOfsY = (lLampDrawY - lWaveY) / f * CInt(hscShadowOffset.Value)
+                    .ObjShadowOfsX = (lCenterX - lLampLogicX) / f * hscShadowOffset.Value
+                    .ObjShadowOfsY = (lCenterY - lLampLogicY) / f * hscShadowOffset.Value
                 End If
 
                 ' enable shadow
-                .ObjShadow = lOldShadowStyle
+                .ObjShadow = lShadowStyle
 
                 ' next shape
-                .ObjMove(CType(0, BTIS.MetaDraw.ObjMove))
+                .ObjMove(ObjMove.moNext)
             Loop
 
         End With
@@ -155,16 +155,16 @@ Public Class Form1
     Private Sub cmbEditMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbEditMode.SelectedIndexChanged
         With MetaDraw1
             Select Case cmbEditMode.SelectedItem
-                Case "View" : .EditMode = CType(0, BTIS.MetaDraw.EditMode)
-                Case "Edit" : .EditMode = CType(11, BTIS.MetaDraw.EditMode) : .MousePointer = CType(0, BTIS.MetaDraw.MousePointer)
-                Case "Rotate" : .EditMode = CType(13, BTIS.MetaDraw.EditMode) : .MousePointer = CType(0, BTIS.MetaDraw.MousePointer)
+                Case "View" : .EditMode = EditMode.View
+                Case "Edit" : .EditMode = CType(11, BTIS.MetaDraw.EditMode) : .MousePointer = MousePointer.Default
+                Case "Rotate" : .EditMode = CType(13, BTIS.MetaDraw.EditMode) : .MousePointer = MousePointer.Default
             End Select
         End With
     End Sub
 
     Private Sub rbtnShadowStyleNone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtnShadowStyleNone.CheckedChanged
         SetSelection(True)
-        MetaDraw1.ObjShadow = 0S
+        MetaDraw1.ObjShadow = ObjShadow.None
         MetaDraw1.ObjSelected = False
     End Sub
 
