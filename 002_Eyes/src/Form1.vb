@@ -61,8 +61,8 @@ Public Class Form1
         Dim OXCent As Single = (r1.Left + r1.Right) / 2
         Dim OYCent As Single = (r1.Top + r1.Bottom) / 2
         ' Travel span: how far the eye's centre can move inside the eye area.
-        Dim SourceX As Single = r1.Width - r2.Width
-        Dim SourceY As Single = r1.Height - r2.Height
+        Dim SpanX As Single = r1.Width - r2.Width
+        Dim SpanY As Single = r1.Height - r2.Height
         Dim NewX As Integer
         Dim NewY As Integer
         Dim dist As Single
@@ -70,9 +70,9 @@ Public Class Form1
         ' X and Y are Integer, so these Single results are rounded to whole logical units.
         X = X - OXCent
         Y = Y - OYCent
-        SourceX = X / SourceX
-        SourceY = Y / SourceY
-        dist = CType(Math.Sqrt(SourceX * SourceX + SourceY * SourceY), Single)
+        SpanX = X / SpanX
+        SpanY = Y / SpanY
+        dist = Math.Sqrt(SpanX * SpanX + SpanY * SpanY)
         'If Inside object, leave object centered!
         If dist > 0.001 Then dist = 0.5 / dist
         X = OXCent + dist * X
