@@ -83,7 +83,7 @@ Public Class Form1
     Private Sub MetaDraw1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MetaDraw1.MouseUp
         'Move the object back to give the appearance of lifting up
         'and shadow back in place
-        If (bHotSpot And bPressed) Or bPressed Then
+        If bPressed Then
             'Move object back up to the left
             With MetaDraw1
                 ' These are the MouseDown offsets reversed, so the button returns exactly: with 10
