@@ -268,13 +268,12 @@ Public Class Form1
 
     Private Sub MDraw_Change(ByVal sender As System.Object, ByVal e As BTIS.MetaDraw.ChangeEventArgs) Handles MDraw.Change
 
-        Dim DummyView As Integer
         ' this demo is supposed to prevent the metafile to be zoomed out of
         ' the screen and therefore we stop any scaling when the new
         ' picture width is bigger than 125% of the view.
-        DummyView = MDraw.ChangeLogicalCoords(MDraw.PicLeft, MDraw.PicTop, 1.25 * MDraw.PicWidth, 1.25 * MDraw.PicHeight, ChangeCoordsFlags.ccScrollBars)
+        MDraw.ChangeLogicalCoords(MDraw.PicLeft, MDraw.PicTop, 1.25 * MDraw.PicWidth, 1.25 * MDraw.PicHeight, ChangeCoordsFlags.ccScrollBars)
 
-        DummyView = MDraw.ChangeLogicalCoords(0, 0, 1000, 1000, ChangeCoordsFlags.ccToMMetafile + ChangeCoordsFlags.ccCtrlFlag)
+        MDraw.ChangeLogicalCoords(0, 0, 1000, 1000, ChangeCoordsFlags.ccToMMetafile + ChangeCoordsFlags.ccCtrlFlag)
 
     End Sub
 End Class
