@@ -96,9 +96,9 @@ Public Class Form1
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim aptsObj() As Point, i, NewSize As Integer
-        Dim Pos As Point, Size As Size, NumPts As Integer
+        Dim Pos As Point, Size As Size, NewObjType As Integer
         Dim ran1X, ran2X, ran1Y, ran2Y As Integer
-        MetaDraw1.Current = 1 ' Set the Layer to 1
+        MetaDraw1.Current = ObjHandle.objGroup1 ' Set the Layer to 1
         MetaDraw1.ObjSelected = False ' When we Add an object, it always stay selected unless we stay unselect
 
         ' Generate Random 2 X values between Picture Top and Left and Bottom And Right
@@ -143,13 +143,12 @@ Public Class Form1
         Size.Width = Abs(ran1X - ran2X)
         Size.Height = Abs(ran1Y - ran2Y)
 
-        ' NumPts holds the selected object type value, not a point count. SelectedItem is read
-        ' late-bound, so nothing being selected throws here.
-        NumPts = CInt(cmbObjType.SelectedItem.ObjTypeIndex)
-        MetaDraw1.AddObject(CType(NumPts, ObjectTypes), New Rectangle(Pos, Size)) ' Creates a new index object
+        ' SelectedItem is read late-bound, so nothing being selected throws here.
+        NewObjType = CInt(cmbObjType.SelectedItem.ObjTypeIndex)
+        MetaDraw1.AddObject(CType(NewObjType, ObjectTypes), New Rectangle(Pos, Size)) ' Creates a new index object
 
         ' Assign different point setting to Each object So we can see the difference
-        Select Case NumPts
+        Select Case NewObjType
             Case ObjectTypes.moBezier
                 ReDim aptsObj(0)
                 aptsObj(0).X = CInt(Int(Rnd() * Abs(MetaDraw1.ObjRight - MetaDraw1.ObjLeft)))
@@ -207,7 +206,7 @@ Public Class Form1
     Private Sub MetaDraw1_Change(ByVal sender As System.Object, ByVal e As BTIS.MetaDraw.ChangeEventArgs) Handles MetaDraw1.Change
         If e.Type = BTIS.MetaDraw.ChangeType.chtAdd Then
             ' The label is refreshed only on additions. Clearing sets it directly.
-            lblInfo.Text = "Total Objects: " & MetaDraw1.ObjCount(1)
+            lblInfo.Text = "Total Objects: " & MetaDraw1.ObjCount(ObjHandle.objGroup1)
         End If
     End Sub
 
@@ -221,8 +220,8 @@ Public Class Form1
     Private Sub btnChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChange.Click
         ' Every failing line below is skipped silently and the rest still run.
         On Error Resume Next ' In case the object is Line or Polyline type that does not have the interior to change
-        If MetaDraw1.ObjCount(2) > 0 Then ' If has object been selected
-            MetaDraw1.Current = 2 ' Make Layer out of current layer
+        If MetaDraw1.ObjCount(ObjHandle.objGroup2) > 0 Then ' If has object been selected
+            MetaDraw1.Current = ObjHandle.objGroup2 ' Make Layer out of current layer
         Else
             MetaDraw1.ObjMove(ObjMove.moFirst) ' Make First Object the Selected Object
         End If
@@ -243,7 +242,7 @@ Public Class Form1
     Private Sub btnBounds_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBounds.Click
         Dim top, right, left, bottom, tmp As Integer
         On Error Resume Next
-        If MetaDraw1.ObjCount(2) > 0 Then
+        If MetaDraw1.ObjCount(ObjHandle.objGroup2) > 0 Then
             ' With a selection the next object is taken, so repeated clicks walk through the
             ' objects.
             MetaDraw1.ObjMove(ObjMove.moNext)
@@ -271,7 +270,7 @@ Public Class Form1
         ' When left lies past PicWidth/8, right is put PicWidth/15 to its left, so the width
         ' passed on is negative. With PicWidth 300 and left 100, right becomes 80 and the width
         ' -20.
-        If CInt(right - left) < MetaDraw1.PicWidth / 15 Then
+        If right - left < MetaDraw1.PicWidth / 15 Then
             If left > MetaDraw1.PicWidth / 8 Then
                 right = CInt(left - (MetaDraw1.PicWidth / 15))
             Else
@@ -279,7 +278,7 @@ Public Class Form1
             End If
         End If
 
-        If CInt(bottom - top) < MetaDraw1.PicHeight / 15 Then
+        If bottom - top < MetaDraw1.PicHeight / 15 Then
             If top > MetaDraw1.PicHeight / 8 Then
                 bottom = CInt(top - (MetaDraw1.PicHeight / 15))
             Else
@@ -287,6 +286,6 @@ Public Class Form1
             End If
         End If
 
-        MetaDraw1.ObjSetBounds(New Rectangle(left, top, CInt(right - left), CInt(bottom - top)))
+        MetaDraw1.ObjSetBounds(New Rectangle(left, top, right - left, bottom - top))
     End Sub
 End Class
