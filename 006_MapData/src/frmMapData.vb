@@ -42,7 +42,7 @@ Partial Public Class frmMapData
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMapData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         bIsInitializing = False
 
         MetaDraw1.HotSpots = True

@@ -29,9 +29,9 @@ Partial Public Class Viewer
     End Sub
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Viewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lstFile.Pattern = "*.emf;*.wmf;*.bmp;*.dib;*.ico;*.jpg;*.jpeg;*.gif;*.tiff;*.exif;*.png;*.mdp"
-        Form1_Resize(Me, EventArgs.Empty)
+        Viewer_Resize(Me, EventArgs.Empty)
     End Sub
 
     Private Sub lstFile_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFile.SelectedIndexChanged
@@ -123,7 +123,7 @@ Partial Public Class Viewer
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub Viewer_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim cMargin As Long = 5
 
         lblInfo.Left = cMargin
